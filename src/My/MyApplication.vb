@@ -1,0 +1,7 @@
+Imports DevExpress.XtraEditors
+
+Namespace My
+    
+    Partial Friend Class MyApplication        
+    End Class
+End Namespace
