@@ -22,8 +22,11 @@ Module modDatabase
         End If
     End Sub
 
+    ''' <summary>
+    ''' The folder of the program (under a test runner, of its assemblies rather than the runner's).
+    ''' </summary>
     Public Sub GetConnectionExport()
-        sConnectionStringExport = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(Application.StartupPath, "DBExport.mdb") & ";"
+        sConnectionStringExport = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DBExport.mdb") & ";"
     End Sub
 
     ''' <summary>
