@@ -159,8 +159,11 @@ Friend Module Harness
             If index < 0 OrElse Not form.Modal Then Continue For
             Dim action As Action(Of Form) = dialogActions(index).Value
             dialogActions.RemoveAt(index)
-            action(form)
-            If form.Visible AndAlso kind IsNot GetType(FileDialog) Then form.Close()
+            ' Posted, so that the message boxes the action brings up are answered by the next ticks.
+            form.BeginInvoke(Sub()
+                                 action(form)
+                                 If form.Visible AndAlso kind IsNot GetType(FileDialog) Then form.Close()
+                             End Sub)
         Next
     End Sub
 End Module
