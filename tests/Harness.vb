@@ -15,6 +15,7 @@ Friend Module Harness
     Public Reply As DialogResult = DialogResult.OK
     Private ReadOnly dialogActions As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private WithEvents watcher As Timer
+    Private ReadOnly opened As New Dictionary(Of Form, Date)
 
     ''' <summary>
     ''' A fresh export database holding these terminals ("No,S/N,name,link mode,port or IP"), devices folder
@@ -23,6 +24,7 @@ Friend Module Harness
     Function Start(timeStamp As String, ParamArray terminals As String()) As frmMain
         Messages.Clear()
         dialogActions.Clear()
+        opened.Clear()
         Reply = DialogResult.OK
         Dim export As String = Path.Combine(Folder, "DBExport.mdb")
         Sql(export, "DROP TABLE IF EXISTS FPTermenal; DELETE FROM tbltransaction")
@@ -131,7 +133,8 @@ Friend Module Harness
     ''' <summary>In the next file dialog, the file name typed in and Open clicked.</summary>
     Sub OnFileDialog(fileName As String)
         dialogActions.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(FileDialog), Sub(form)
-            Dim box As Control = All(form).First(Function(control) TypeOf control Is ComboBox AndAlso control.Parent Is form)
+                Dim label As Control = All(form).First(Function(control) control.Text = "File name:")
+            Dim box As Control = All(form).Where(Function(control) control.GetType() Is GetType(ComboBox)).OrderBy(Function(control) Math.Abs(control.Top - label.Top)).First()
             box.Text = fileName
             Buttons(form).First(Function(button) button.Text = "Open").PerformClick()
         End Sub))
@@ -156,6 +159,12 @@ Friend Module Harness
             End If
             Dim kind As Type = If(form.GetType().Name = "DialogForm", GetType(FileDialog), form.GetType())
             Dim index As Integer = dialogActions.FindIndex(Function(pair) pair.Key Is kind)
+            If form.Modal AndAlso Not opened.ContainsKey(form) Then opened(form) = Date.Now
+            If form.Modal AndAlso index < 0 AndAlso Date.Now - opened(form) > TimeSpan.FromSeconds(10) Then
+                ' A dialog that the test did not expect: closed, so that the test fails instead of hanging.
+                Messages.Add("unanswered " & form.Text)
+                form.Close()
+            End If
             If index < 0 OrElse Not form.Modal Then Continue For
             Dim action As Action(Of Form) = dialogActions(index).Value
             dialogActions.RemoveAt(index)
