@@ -26,6 +26,7 @@ Friend Module Harness
         dialogActions.Clear()
         opened.Clear()
         Reply = DialogResult.OK
+        Environment.CurrentDirectory = Folder
         Dim export As String = Path.Combine(Folder, "DBExport.mdb")
         Sql(export, "DROP TABLE IF EXISTS FPTermenal; DELETE FROM tbltransaction")
         If terminals.Length > 0 Then Sql(export, "CREATE TABLE FPTermenal(FPNumber Integer PRIMARY KEY,FPID VARCHAR(10),NameFP VARCHAR(100),LinkMod Integer,IP_Comp VARCHAR(20))")

@@ -642,7 +642,7 @@ nextloop:
 
     End Sub
     Sub CheckFileType()
-        Dim fInfo As New FileInfo(dlg.SafeFileName.ToString)
+        Dim fInfo As New FileInfo(dlg.FileName.ToString)
         Dim strFileType As String = fInfo.Extension.ToString.ToLower
         If strFileType = ".xls" Or strFileType = ".xlsx" Then
             ReadFileExcel(fInfo.FullName.ToString)
@@ -680,6 +680,7 @@ nextloop:
             iConn.Open()
             iFieldName = New OleDbCommand("SELECT * FROM [Sheet1$]", iConn)
             iReader = iFieldName.ExecuteReader
+            Conn = New OleDbConnection(sConnectionString)
             If Conn.State = ConnectionState.Closed Then
                 Conn.Open()
             End If
@@ -704,6 +705,7 @@ nextloop:
             Loop
 
             iCmd = New OleDbCommand(strSQL, Conn)
+            iCmd.ExecuteNonQuery()
 
             XtraMessageBox.Show("Complete !!!", "Promt", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
