@@ -9,7 +9,7 @@ Public Class DeviceTests
 
     Private Shared Function StartWithTwoDevices(timeStamp As String) As frmMain
         Device(5, "1001,2026-12-15 08:00:00,0", "1002,2026-12-15 17:05:00,1")
-        Device(7, "2001,2025-01-02 07:59:59,0", "2002,2025-01-02 12:00:00,1", "2003,2025-01-02 18:30:00,2")
+        Device(7, "2001,2025-01-02 07:59:59,0", "2002,2025-01-02 12:00:00,1", "2003,2568-01-02 18:30:00,2")
         Device(8, "3001,2026-12-15 09:00:00,0")
         Dim main = Start(timeStamp, "1,5,Front,0,1", "2,7,Back,1,127.0.0.1", "3,8,Side,0,2")
         Check(main, "1(Front)", "2(Back)")
@@ -17,7 +17,7 @@ Public Class DeviceTests
     End Function
 
     Private Shared ReadOnly FiveRecords As String() = {"1001 2026/12/15 08:00:00 IN 5", "1002 2026/12/15 17:05:00 OUT 5",
-        "2001 2025/01/02 07:59:59 IN 7", "2002 2025/01/02 12:00:00 OUT 7", "2003 2025/01/02 18:30:00  7"}
+        "2001 2025/01/02 07:59:59 IN 7", "2002 2025/01/02 12:00:00 OUT 7", "2003 2568/01/02 18:30:00  7"}
 
     <Fact>
     Sub ReadRecordListsTheRecordsOfTheCheckedTerminals()

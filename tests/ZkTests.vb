@@ -7,7 +7,7 @@ Public Class ZkTests
 
     Private Shared Function ZkDatabase() As String
         Return NewDatabase("ZK.sql", "INSERT INTO USERINFO VALUES(1,'1001'); INSERT INTO USERINFO VALUES(2,'1002');" &
-                           "INSERT INTO CHECKINOUT VALUES(1,'2026-12-15 08:00:00','I','3'); INSERT INTO CHECKINOUT VALUES(2,'2026-01-02 17:05:30','O','4')")
+                           "INSERT INTO CHECKINOUT VALUES(1,'2026-12-15 08:00:00','I','3'); INSERT INTO CHECKINOUT VALUES(1,'2569-03-04 10:00:00','i','3'); INSERT INTO CHECKINOUT VALUES(2,'2026-01-02 17:05:30','O','4')")
     End Function
 
     <Fact>
@@ -50,8 +50,8 @@ Public Class ZkTests
             Registry.SetValue(ZkKey, "Database", ZkDatabase())
             Click(main, "Import DBZK to TA")
             Click(main, "Import DBZK to TA")
-            Assert.Equal({"3|1001|2569/12/15 08:00:00|IN|0|1", "4|1002|2569/01/02 17:05:30|OUT|0|1"}, Rows(timeStamp, "SELECT * FROM tbltransaction ORDER BY HumanID"))
-            Assert.Equal({"1001 2569/12/15 08:00:00 IN 3", "1002 2569/01/02 17:05:30 OUT 4"},
+            Assert.Equal({"3|1001|2569/03/04 10:00:00|IN|0|1", "3|1001|2569/12/15 08:00:00|IN|0|1", "4|1002|2569/01/02 17:05:30|OUT|0|1"}, Rows(timeStamp, "SELECT * FROM tbltransaction ORDER BY HumanID, StampDateTime"))
+            Assert.Equal({"1001 2569/12/15 08:00:00 IN 3", "1001 2569/03/04 10:00:00 IN 3", "1002 2569/01/02 17:05:30 OUT 4"},
                          main.lstZK.Items.Cast(Of ListViewItem).Select(Function(item) String.Join(" ", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(subItem) subItem.Text))))
             Assert.Equal({"Import ZK to TA Complete !!!", "Import ZK to TA Complete !!!"}, Messages)
         Finally
