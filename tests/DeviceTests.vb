@@ -3,10 +3,6 @@ Imports Import_Time
 ''' <summary>Read record, Import to TA, Clear record and testConnect (jobs 7 to 9 and 15).</summary>
 Public Class DeviceTests
 
-    Private Shared Function Listed(list As ListView) As IEnumerable(Of String)
-        Return list.Items.Cast(Of ListViewItem).Select(Function(item) String.Join(" ", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(subItem) subItem.Text.TrimEnd(ChrW(0)))))
-    End Function
-
     Private Shared Function StartWithTwoDevices(timeStamp As String) As frmMain
         Device(5, "1001,2026-12-15 08:00:00,0", "1002,2026-12-15 17:05:00,1")
         Device(7, "2001,2025-01-02 07:59:59,0", "2002,2025-01-02 12:00:00,1", "2003,2568-01-02 18:30:00,2")

@@ -20,10 +20,6 @@ Public Class FileTests
         Return file
     End Function
 
-    Private Shared Function Listed(main As frmMain) As IEnumerable(Of String)
-        Return main.lstEP300.Items.Cast(Of ListViewItem).Select(Function(item) String.Join(" ", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(subItem) subItem.Text)))
-    End Function
-
     Private Shared ReadOnly TwoRecords As String() = {"1001,2026-12-15 08:00:00,0", "70000,2025-01-02 17:05:30,1"}
 
     <Fact>
@@ -32,7 +28,7 @@ Public Class FileTests
         Try
             OnFileDialog(Kq(TwoRecords))
             Click(main, "Read file record")
-            Assert.Equal({"1001 2026/12/15 08:00:00 IN 0", "70000 2025/01/02 17:05:30 OUT 0"}, Listed(main))
+            Assert.Equal({"1001 2026/12/15 08:00:00 IN 0", "70000 2025/01/02 17:05:30 OUT 0"}, Listed(main.lstEP300))
             File.WriteAllBytes(Path.Combine(Path.GetTempPath(), "import-time-records.kq"), {})
             OnFileDialog(Path.Combine(Path.GetTempPath(), "import-time-records.kq"))
             Click(main, "Read file record")

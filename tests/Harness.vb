@@ -86,6 +86,11 @@ Friend Module Harness
         IO.File.WriteAllLines(Path.Combine(Devices, serialNumber & ".txt"), records)
     End Sub
 
+    ''' <summary>Each row of a record list without its number; the device's time ends in a NUL, which is dropped.</summary>
+    Function Listed(list As ListView) As IEnumerable(Of String)
+        Return list.Items.Cast(Of ListViewItem).Select(Function(item) String.Join(" ", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(subItem) subItem.Text.TrimEnd(ChrW(0)))))
+    End Function
+
     Sub Check(main As frmMain, ParamArray items As String())
         For Each item As ListViewItem In main.lstview.Items
             item.Checked = items.Contains(item.Text)

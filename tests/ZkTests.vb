@@ -52,7 +52,7 @@ Public Class ZkTests
             Click(main, "Import DBZK to TA")
             Assert.Equal({"3|1001|2569/03/04 10:00:00|IN|0|1", "3|1001|2569/12/15 08:00:00|IN|0|1", "4|1002|2569/01/02 17:05:30|OUT|0|1"}, Rows(timeStamp, "SELECT * FROM tbltransaction ORDER BY HumanID, StampDateTime"))
             Assert.Equal({"1001 2569/12/15 08:00:00 IN 3", "1001 2569/03/04 10:00:00 IN 3", "1002 2569/01/02 17:05:30 OUT 4"},
-                         main.lstZK.Items.Cast(Of ListViewItem).Select(Function(item) String.Join(" ", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(subItem) subItem.Text))))
+                         Listed(main.lstZK))
             Assert.Equal({"Import ZK to TA Complete !!!", "Import ZK to TA Complete !!!"}, Messages)
         Finally
             [Stop]()
