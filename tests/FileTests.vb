@@ -3,24 +3,24 @@ Imports Import_Time
 ''' <summary>Read file record, Import file to TA and Export to Text (jobs 10 to 12).</summary>
 Public Class FileTests
 
-    ''' <summary>A backup file: a 3-byte big-endian count, then 14 bytes a record (person ID in bytes 1-4,
-    ''' seconds since 2000-01-01 in bytes 5-8, status in byte 10).</summary>
+    ''' <summary>A backup file: a 3-byte big-endian count, then 14 bytes a record (terminal ID in byte 0,
+    ''' person ID in bytes 1-4, seconds since 2000-01-01 in bytes 5-8, status in byte 10).</summary>
     Private Shared Function Kq(ParamArray records As String()) As String
         Dim file As String = Path.Combine(Path.GetTempPath(), "import-time-records.kq")
         Dim data As New List(Of Byte)({0, 0, CByte(records.Length)})
         For Each record In records
             Dim fields As String() = record.Split(","c)
-            Dim seconds As Long = CLng((Date.Parse(fields(1)) - #1/1/2000#).TotalSeconds)
-            Dim person As Long = CLng(fields(0))
-            data.AddRange({0, CByte(person >> 24), CByte((person >> 16) And 255), CByte((person >> 8) And 255), CByte(person And 255),
+            Dim seconds As Long = CLng((Date.Parse(fields(2)) - #1/1/2000#).TotalSeconds)
+            Dim person As Long = CLng(fields(1))
+            data.AddRange({CByte(fields(0)), CByte(person >> 24), CByte((person >> 16) And 255), CByte((person >> 8) And 255), CByte(person And 255),
                            CByte(seconds >> 24), CByte((seconds >> 16) And 255), CByte((seconds >> 8) And 255), CByte(seconds And 255),
-                           0, CByte(fields(2)), 0, 0, 0})
+                           0, CByte(fields(3)), 0, 0, 0})
         Next
         IO.File.WriteAllBytes(file, data.ToArray())
         Return file
     End Function
 
-    Private Shared ReadOnly TwoRecords As String() = {"1001,2026-12-15 08:00:00,0", "70000,2025-01-02 17:05:30,1"}
+    Private Shared ReadOnly TwoRecords As String() = {"5,1001,2026-12-15 08:00:00,0", "7,70000,2025-01-02 17:05:30,1"}
 
     <Fact>
     Sub ReadFileRecordListsTheRecordsOfABackupFileAndRefusesAnEmptyOne()
@@ -28,7 +28,7 @@ Public Class FileTests
         Try
             OnFileDialog(Kq(TwoRecords))
             Click(main, "Read file record")
-            Assert.Equal({"1001 2026/12/15 08:00:00 IN 0", "70000 2025/01/02 17:05:30 OUT 0"}, Listed(main.lstEP300))
+            Assert.Equal({"1001 2026/12/15 08:00:00 IN 5", "70000 2025/01/02 17:05:30 OUT 7"}, Listed(main.lstEP300))
             File.WriteAllBytes(Path.Combine(Path.GetTempPath(), "import-time-records.kq"), {})
             OnFileDialog(Path.Combine(Path.GetTempPath(), "import-time-records.kq"))
             Click(main, "Read file record")
@@ -45,7 +45,7 @@ Public Class FileTests
         Try
             OnFileDialog(Kq(TwoRecords))
             Click(main, "Import file to TA")
-            Assert.Equal({"0|1001|2569/12/15 08:00:00|IN|0|1", "0|70000|2568/01/02 17:05:30|OUT|0|1"}, Rows(timeStamp, "SELECT * FROM tbltransaction ORDER BY HumanID"))
+            Assert.Equal({"5|1001|2569/12/15 08:00:00|IN|0|1", "7|70000|2568/01/02 17:05:30|OUT|0|1"}, Rows(timeStamp, "SELECT * FROM tbltransaction ORDER BY HumanID"))
             Assert.Equal(2, main.lstEP300.Items.Count)
         Finally
             [Stop]()
@@ -87,7 +87,7 @@ Public Class FileTests
             OnFileDialog(Kq(TwoRecords))
             Click(main, "Read file record")
             Click(main, "Export to Text")
-            Assert.Equal({"0|1001|2569/12/15 08:00:00|IN|0|1", "0|70000|2568/01/02 17:05:30|OUT|0|1"}, Rows(export, "SELECT * FROM tbltransaction ORDER BY HumanID"))
+            Assert.Equal({"5|1001|2569/12/15 08:00:00|IN|0|1", "7|70000|2568/01/02 17:05:30|OUT|0|1"}, Rows(export, "SELECT * FROM tbltransaction ORDER BY HumanID"))
         Finally
             [Stop]()
         End Try

@@ -87,7 +87,7 @@ Public Class TerminalTests
     End Sub
 
     <Fact>
-    Sub DeleteRemovesTheCheckedTerminalsAfterTheConfirmation()
+    Sub DeleteRemovesTheCheckedTerminalsAfterTheConfirmationAndKeepsThemWhenTheDatabaseCannotOpen()
         Dim main = Start(Nothing, "1,5,Front,0,1", "2,7,Back,1,127.0.0.1", "3,8,Side,0,2")
         Try
             Click(main, "Delete")
@@ -97,6 +97,12 @@ Public Class TerminalTests
             Click(main, "Delete")
             Assert.Equal(3, Saved().Count)
             Reply = DialogResult.OK
+            Dim export As String = sConnectionStringExport
+            sConnectionStringExport = export.Replace("DBExport.mdb", "missing.mdb")
+            Click(main, "Delete")
+            sConnectionStringExport = export
+            Assert.Equal(3, main.lstview.Items.Count)
+            Assert.StartsWith("Could not find file", Messages.Last())
             Click(main, "Delete")
             Assert.Equal({"2|7|Back|1|127.0.0.1"}, Saved())
             Assert.Equal({"2(Back)"}, main.lstview.Items.Cast(Of ListViewItem).Select(Function(item) item.Text))

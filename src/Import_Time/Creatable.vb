@@ -24,6 +24,7 @@ Module Creatable
             Comm.ExecuteNonQuery()
             Conn.Close()
         Catch ex As Exception
+            Conn.Close()
             XtraMessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

@@ -17,6 +17,8 @@ Public Class frmDBConfig
     End Sub
 
     Private Sub frmDBConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        txtDatabaseZK.Text = ReadKey("HKCU\SOFTWARE\DRAVABEX TimeStamp\Connect ZK\Database")
+        txtpassZK.Text = ReadKey("HKCU\SOFTWARE\DRAVABEX TimeStamp\Connect ZK\PWD")
         GetConnectionstringZK()
     End Sub
 

@@ -273,6 +273,8 @@ nextloop:
             Return Nothing
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, "Promt", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            Conn.Close()
         End Try
     End Function
     Public Function GetFPID(ByVal FPnumber As Integer, ByRef Likemod As Integer, ByRef IPComp As String) As Integer
@@ -416,7 +418,8 @@ nextloop:
                     Conn = New OleDbConnection(sConnectionStringExport)
                     Conn.Open()
                 Catch ex As Exception
-
+                    XtraMessageBox.Show(ex.Message, "System prompt", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End Try
                 For index As Integer = 0 To strArray.Length - 1
                     lstview.Items(strArray(index)).Remove()
@@ -528,6 +531,10 @@ nextloop:
                 Application.DoEvents()
                 ' Read the record (14 bytes)
                 ReadSize = reader.Read(Data, 0, 14)
+                If ReadSize <> 14UI Then Throw New EndOfStreamException()
+
+                ' Terminal ID
+                CkRec.ID = Data(0)
 
                 ' PersonID
                 CkRec.PersonID = CInt((CUInt(Data(1)) << 24) + (CUInt(Data(2)) << 16) + (CUInt(Data(3)) << 8) + Data(4))
@@ -604,6 +611,7 @@ nextloop:
             MsgBox("File Error!")
         Finally
             reader.Close()
+            Conn.Close()
         End Try
     End Sub
 
@@ -711,6 +719,9 @@ nextloop:
         Catch ex As Exception
             XtraMessageBox.Show("Can not insert into database TimeStamp !!!", "System promt", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
+        Finally
+            iConn.Close()
+            Conn.Close()
         End Try
     End Sub
 
@@ -731,11 +742,11 @@ nextloop:
     End Sub
 
     Private Sub BarButtonItem11_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem11.ItemClick
+        Dim cnn As OleDbConnection
         Try
             Dim icmd As OleDbCommand
             Dim sConnection As String
             Dim DBPath, PWD As String
-            Dim cnn As OleDbConnection
             Dim rwDataReader As OleDbDataReader
             Dim strSQL, DateVal, StampStat As String
             DBPath = modDatabase.ReadKey("HKCU\SOFTWARE\DRAVABEX TimeStamp\Connect ZK\Database")
@@ -789,6 +800,7 @@ nextloop:
             XtraMessageBox.Show("Import ZK to TA Complete !!!", "Promt", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
+            If cnn IsNot Nothing Then cnn.Close()
             XtraMessageBox.Show(ex.Message, "System promt", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 

@@ -650,6 +650,7 @@ namespace Import_Time
             }
             catch (Exception ex)
             {
+                Creatable.Conn.Close();
                 global::DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error); return;
             }
 

@@ -120,6 +120,7 @@ Public Class frmtermenal
             Comm.ExecuteNonQuery()
             Conn.Close()
         Catch exp As Exception
+            Conn.Close()
             DevExpress.XtraEditors.XtraMessageBox.Show(exp.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' On a failed save the dialog stays open and the main list is not reloaded.
             Exit Sub
