@@ -15,11 +15,7 @@ Public Class clsConnectDevice
     ''' </summary>
     Private Sub ConnecDevice()
         Dim Blnerror As Boolean = False
-        Dim sTemp As String
-        Dim arrTemp As New Object
-        arrTemp = iData
-        sTemp = arrTemp
-        Dim temp = sTemp.Split(",")
+        Dim temp = iData.Split(",")
         If temp.Length = 0 Then Exit Sub
         Dim iDeviceInfo As CKT_DLL.DEVICEINFO
         If temp(0) = 0 Then

@@ -95,7 +95,7 @@ Public Class frmMain
     Public Function testConnect(ByVal iData As String)
         Dim stInfo As New CKT_DLL.NETINFO
         Dim bSuccess As Boolean = False
-        Dim TextText As String
+        Dim NetInfoText As String
 
         Dim iItem As String() = iData.Split(",")
         If iItem.Length = 0 Then
@@ -113,11 +113,11 @@ Public Class frmMain
 
         If CKT_DLL.CKT_GetDeviceNetInfo(iItem(1), stInfo) Then
 
-            TextText = "IP: " & stInfo.IP(0) & "." & stInfo.IP(1) & "." & stInfo.IP(2) & "." & stInfo.IP(3) & vbLf
-            TextText = TextText & "Mask: " & stInfo.Mask(0) & "." & stInfo.Mask(1) & "." & stInfo.Mask(2) & "." & stInfo.Mask(3) & vbLf
-            TextText = TextText & "Gate: " & stInfo.Gateway(0) & "." & stInfo.Gateway(1) & "." & stInfo.Gateway(2) & "." & stInfo.Gateway(3) & vbLf
-            TextText = TextText & "Server: " & stInfo.ServerIP(0) & "." & stInfo.ServerIP(1) & "." & stInfo.ServerIP(2) & "." & stInfo.ServerIP(3) & vbLf
-            TextText = TextText & "MAC: " & stInfo.MAC(0) & "." & stInfo.MAC(1) & "." & stInfo.MAC(2) & "." & stInfo.MAC(3) & "." & stInfo.MAC(4) & "." & stInfo.MAC(5) & vbLf
+            NetInfoText = "IP: " & stInfo.IP(0) & "." & stInfo.IP(1) & "." & stInfo.IP(2) & "." & stInfo.IP(3) & vbLf
+            NetInfoText = NetInfoText & "Mask: " & stInfo.Mask(0) & "." & stInfo.Mask(1) & "." & stInfo.Mask(2) & "." & stInfo.Mask(3) & vbLf
+            NetInfoText = NetInfoText & "Gate: " & stInfo.Gateway(0) & "." & stInfo.Gateway(1) & "." & stInfo.Gateway(2) & "." & stInfo.Gateway(3) & vbLf
+            NetInfoText = NetInfoText & "Server: " & stInfo.ServerIP(0) & "." & stInfo.ServerIP(1) & "." & stInfo.ServerIP(2) & "." & stInfo.ServerIP(3) & vbLf
+            NetInfoText = NetInfoText & "MAC: " & stInfo.MAC(0) & "." & stInfo.MAC(1) & "." & stInfo.MAC(2) & "." & stInfo.MAC(3) & "." & stInfo.MAC(4) & "." & stInfo.MAC(5) & vbLf
             bSuccess = True
         Else
             bSuccess = False
@@ -277,7 +277,7 @@ nextloop:
             Conn.Close()
         End Try
     End Function
-    Public Function GetFPID(ByVal FPnumber As Integer, ByRef Likemod As Integer, ByRef IPComp As String) As Integer
+    Public Function GetFPID(ByVal FPnumber As Integer, ByRef LinkMod As Integer, ByRef IPComp As String) As Integer
         Dim FpiD As Integer
         Dim strSQL As String
         strSQL = "Select FPID,LinkMod,IP_Comp from FPTermenal where FPNumber = " & FPnumber & ""
@@ -289,7 +289,7 @@ nextloop:
         For Each dt In db.Tables(dtTableName).Rows
             Application.DoEvents()
             FpiD = CInt(dt(0))
-            Likemod = CInt(dt(1))
+            LinkMod = CInt(dt(1))
             IPComp = dt(2)
 
         Next
@@ -303,8 +303,8 @@ nextloop:
     Private Sub ReviewLst()
         Dim dvi() As clsConnectDevice
         Dim index As Integer
-        Dim iport As Integer = 0
-        Dim ibaud As String = 0
+        Dim LinkMod As Integer = 0
+        Dim IPComp As String = 0
         index = 0
         Dim data As String = ""
         lstview.BackColor = Control.DefaultBackColor
@@ -317,13 +317,13 @@ nextloop:
             AddHandler dvi(index).Onerror, New clsConnectDevice.OnerrorEventHandler(AddressOf OnconDeviceErr)
             Try
                 Dim Fpnumber As Integer = Mid(lstview.Items(index).Text, 1, InStr(lstview.Items(index).Text, "(") - 1)
-                IDNumber = GetFPID(Fpnumber, iport, ibaud)
-                data = iport & "," & IDNumber & "," & ibaud & "," & lstview.Items(index).Text
+                IDNumber = GetFPID(Fpnumber, LinkMod, IPComp)
+                data = LinkMod & "," & IDNumber & "," & IPComp & "," & lstview.Items(index).Text
                 dvi(index).iData = data
                 dvi(index).thConnectDevice()
                 lstview.Refresh()
-                iport = 0
-                ibaud = 0
+                LinkMod = 0
+                IPComp = 0
                 Console.WriteLine(index)
             Catch ex As Exception
                 Console.WriteLine(index)
