@@ -505,7 +505,7 @@ nextloop:
             Dim Total As Integer
             Dim Data As Byte()
             Dim NewItem As ListViewItem
-            Dim SQLstr As String
+            Dim TxtDate As String
             ' Allocate data
             Data = New Byte(15) {}
 
@@ -560,7 +560,7 @@ nextloop:
                     If CInt(Mid(St1, 1, 4)) < 2500 Then
                         St1 = St1.Replace(Mid(St1, 1, 4), CInt(Mid(St1, 1, 4)) + 543)
                     End If
-                    SQLstr = String.Format("{0} {1}", St1, St2)
+                    TxtDate = String.Format("{0} {1}", St1, St2)
 
                     If CkRec.Stat = 0 Then
                         TxtStat = "IN"
@@ -574,14 +574,14 @@ nextloop:
                     Comm = New OleDbCommand(SqlDelete, Conn)
                     Comm.Parameters.AddWithValue("@TerminalID", CStr(CkRec.ID))
                     Comm.Parameters.AddWithValue("@HumanID", CStr(CkRec.PersonID))
-                    Comm.Parameters.AddWithValue("@StampDateTime", SQLstr)
+                    Comm.Parameters.AddWithValue("@StampDateTime", TxtDate)
                     Comm.Parameters.AddWithValue("@StampStat", TxtStat)
                     Comm.ExecuteNonQuery()
                     Dim SqlInsert As String = "Insert into tbltransaction(TerminalID,HumanID,StampDateTime,StampStat,Process,Upload) values(?,?,?,?,'0','1')"
                     Comm = New OleDbCommand(SqlInsert, Conn)
                     Comm.Parameters.AddWithValue("@TerminalID", CStr(CkRec.ID))
                     Comm.Parameters.AddWithValue("@HumanID", CStr(CkRec.PersonID))
-                    Comm.Parameters.AddWithValue("@StampDateTime", SQLstr)
+                    Comm.Parameters.AddWithValue("@StampDateTime", TxtDate)
                     Comm.Parameters.AddWithValue("@StampStat", TxtStat)
                     Comm.ExecuteNonQuery()
                 End If
